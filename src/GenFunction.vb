@@ -19,21 +19,22 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' <summary>
         ''' Registers a script to run when the page loads, after a full or a partial postback. Each call
         ''' gets a key of its own, so every script registered in a request runs, in the order called. A
-        ''' full postback writes the scripts into one block: the ";" added keeps each one apart.
+        ''' full postback writes the scripts into one block: the line break added ends each one there.
         ''' </summary>
         Public Sub RunScript(ByVal page As Page, ByVal script As String, ByVal addScriptTags As Boolean)
-            ScriptManager.RegisterStartupScript(page, page.GetType(), Guid.NewGuid().ToString(), If(addScriptTags, script & ";", script), addScriptTags)
+            ScriptManager.RegisterStartupScript(page, page.GetType(), Guid.NewGuid().ToString(), If(addScriptTags, script & vbLf, script), addScriptTags)
         End Sub
 
         ''' <summary>
-        ''' Appends one line, with the date and time, to the site's error log App_Data/ErrorLog.txt.
+        ''' Appends one line, with the date and time, to the site's error log App_Data/ErrorLog.txt; line
+        ''' breaks in what it is given are written as spaces.
         ''' </summary>
         Public Sub AddToLogFile(ByVal logText As String, ByVal pageName As String, ByVal methodName As String, ByVal ex As Exception)
             Dim line As String = Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & logText
             If pageName <> "" Then line &= " | " & pageName
             If methodName <> "" Then line &= " | " & methodName
             If ex IsNot Nothing Then line &= " | " & ex.ToString()
-            File.AppendAllText(HttpContext.Current.Server.MapPath("~/App_Data/ErrorLog.txt"), line & Environment.NewLine)
+            File.AppendAllText(HttpContext.Current.Server.MapPath("~/App_Data/ErrorLog.txt"), line.Replace(Environment.NewLine, " ") & Environment.NewLine)
         End Sub
 
     End Class
