@@ -6,7 +6,8 @@ Public Class SiteFixture
     Implements IDisposable
 
     Public ReadOnly Site As String = Path.Combine(Path.GetTempPath(), "mobilesettings-tests-" & Guid.NewGuid().ToString("N"))
-    Public ReadOnly BaseUrl As String = "http://127.0.0.1:8190/"
+    Private Const Port As String = "8190"
+    Public ReadOnly BaseUrl As String = "http://127.0.0.1:" & Port & "/"
     Private ReadOnly server As Process
 
     Public Sub New()
@@ -23,7 +24,7 @@ Public Class SiteFixture
         Next
 
         Dim start As New ProcessStartInfo("bash", {Path.Combine(root, "start.sh")})
-        start.Environment("PORT") = "8190"
+        start.Environment("PORT") = Port
         start.Environment("SITE") = Site
         server = Process.Start(start)
 
@@ -37,6 +38,7 @@ Public Class SiteFixture
                 Threading.Thread.Sleep(500)
             Next
         End Using
+        server.Kill(True)
         Throw New TimeoutException("The site did not start at " & BaseUrl)
     End Sub
 
