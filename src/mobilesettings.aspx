@@ -59,7 +59,7 @@
                 <div><label for="cmdInvestigationEnabled">Investigation</label> <asp:DropDownList ID="cmdInvestigationEnabled" runat="server"><asp:ListItem Value="Y">Yes</asp:ListItem><asp:ListItem Value="N">No</asp:ListItem></asp:DropDownList></div>
                 <div><label for="cmdAppoinmentEnabled">Appointment</label> <asp:DropDownList ID="cmdAppoinmentEnabled" runat="server"><asp:ListItem Value="Y">Yes</asp:ListItem><asp:ListItem Value="N">No</asp:ListItem></asp:DropDownList></div>
             </div>
-            <div id="divMessage" runat="server" style="display:none"></div>
+            <div id="divMessage" runat="server" style="display:none;"></div>
             <input type="hidden" id="hidMode" runat="server" />
             <input type="button" id="btnUpdate" runat="server" value="Update" />
             <span id="SvingMasg" runat="server"></span>

@@ -109,7 +109,8 @@ Partial Class PP_MobileSettings
             ' error text, while an exception shows its own message.
             result = _PortalUsrBll.SaveMobileSettings(PortalMobAppSettings)
             If result = True Then
-                divMessage.Attributes.Add("color", "balck")
+                SvingMasg.InnerText = ""
+                divMessage.Style.Add("color", "black")
                 divMessage.InnerText = "Data Updated Successfully"
                 _genFun.RunScript(Me, " ShowMessage();$('#DivMain').show();", True)
                 ' A successful reload also sets hidMode to "U", since a row now exists.
