@@ -19,22 +19,22 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents DivMainMsg As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
-    '''cmbAappLoginType control.
+    '''cmbAppLoginType control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents cmbAappLoginType As Global.System.Web.UI.WebControls.DropDownList
+    Protected WithEvents cmbAppLoginType As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
-    '''cmbAappForceUpdateReq control.
+    '''cmbAppForceUpdateReq control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents cmbAappForceUpdateReq As Global.System.Web.UI.WebControls.DropDownList
+    Protected WithEvents cmbAppForceUpdateReq As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
     '''txtHosturl control.
@@ -100,22 +100,22 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents txtDateLimit As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
-    '''cmbMemberOtPreq control.
+    '''cmbMemberOtpReq control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents cmbMemberOtPreq As Global.System.Web.UI.WebControls.DropDownList
+    Protected WithEvents cmbMemberOtpReq As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
-    '''txtPayementGateWayUrl control.
+    '''txtPaymentGateWayUrl control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtPayementGateWayUrl As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents txtPaymentGateWayUrl As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''cmbMarkarrival control.
@@ -127,13 +127,13 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents cmbMarkarrival As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
-    '''txtHostipAddres control.
+    '''txtHostipAddress control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtHostipAddres As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents txtHostipAddress As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''txtDescription control.
@@ -235,13 +235,13 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents cmdSignupMrdMandatory As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
-    '''cmdCallCentereMall control.
+    '''cmdCallCenterEmail control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents cmdCallCentereMall As Global.System.Web.UI.WebControls.DropDownList
+    Protected WithEvents cmdCallCenterEmail As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
     '''cmdEnableEmailAppointment control.
@@ -253,13 +253,13 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents cmdEnableEmailAppointment As Global.System.Web.UI.WebControls.DropDownList
 
     '''<summary>
-    '''txtOtpPtExtFormat control.
+    '''txtOtpTextFormat control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtOtpPtExtFormat As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents txtOtpTextFormat As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''txtDefCountryCode control.
@@ -307,31 +307,31 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents txtNewUserRegHint As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
-    '''txtLoginSreenEnLabel1 control.
+    '''txtLoginScreenEnLabel1 control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtLoginSreenEnLabel1 As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents txtLoginScreenEnLabel1 As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
-    '''txtLoginSreenEnLabel2 control.
+    '''txtLoginScreenEnLabel2 control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtLoginSreenEnLabel2 As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents txtLoginScreenEnLabel2 As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
-    '''txtNewStabTitle control.
+    '''txtNewsTabTitle control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtNewStabTitle As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents txtNewsTabTitle As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''cmdTeleConsultEnabled control.
@@ -424,13 +424,13 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents btnUpdate As Global.System.Web.UI.HtmlControls.HtmlInputButton
 
     '''<summary>
-    '''SvingMasg control.
+    '''SavingMsg control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents SvingMasg As Global.System.Web.UI.HtmlControls.HtmlGenericControl
+    Protected WithEvents SavingMsg As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''updPatientList control.

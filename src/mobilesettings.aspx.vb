@@ -46,7 +46,7 @@ Partial Class PP_MobileSettings
 
         Try
 
-            SvingMasg.InnerText = "Saving..."
+            SavingMsg.InnerText = "Saving..."
 
             Dim PortalMobAppSettings As New PortalMobAppSettingsDTO
 
@@ -55,8 +55,8 @@ Partial Class PP_MobileSettings
             _genFun.RunScript(Me, "$('#divMessage').hide()", True)
 
             With PortalMobAppSettings
-                .ApploginType = cmbAappLoginType.SelectedValue.Trim()
-                .AppforceUpdateReq = cmbAappForceUpdateReq.SelectedValue.Trim()
+                .ApploginType = cmbAppLoginType.SelectedValue.Trim()
+                .AppforceUpdateReq = cmbAppForceUpdateReq.SelectedValue.Trim()
                 .HostURL = txtHosturl.Value.Trim()
                 .UpdateAvailable = cmbUpdateAvailable.SelectedValue.Trim()
                 .AppToken = txtApptoken.Value.Trim()
@@ -69,10 +69,10 @@ Partial Class PP_MobileSettings
                 ' throws and the Catch shows the exception text.
                 If txtDateLimit.Value = "" Then txtDateLimit.Value = 0
                 .DateLimit = CInt(txtDateLimit.Value.Trim())
-                .MemberOTPReq = cmbMemberOtPreq.SelectedValue.Trim()
-                .PaymentGateWayURL = txtPayementGateWayUrl.Value.Trim()
+                .MemberOTPReq = cmbMemberOtpReq.SelectedValue.Trim()
+                .PaymentGateWayURL = txtPaymentGateWayUrl.Value.Trim()
                 .MarkArrival = cmbMarkarrival.SelectedValue.Trim()
-                .HostipAddress = txtHostipAddres.Value.Trim()
+                .HostipAddress = txtHostipAddress.Value.Trim()
                 .Description = txtDescription.Value.Trim()
                 .Website = txtWebsite.Value.Trim()
                 .TcLink = txtTcLink.Value.Trim()
@@ -84,17 +84,17 @@ Partial Class PP_MobileSettings
                 .PACSenabled = cmdPacsEnabled.SelectedValue.Trim()
                 .ShowBookingId = cmdshowBookingId.SelectedValue.Trim()
                 .SignupMRDMandatory = cmdSignupMrdMandatory.SelectedValue.Trim()
-                .CallCenterEmail = cmdCallCentereMall.SelectedValue.Trim()
+                .CallCenterEmail = cmdCallCenterEmail.SelectedValue.Trim()
                 .EnableEmailAppointment = cmdEnableEmailAppointment.SelectedValue.Trim()
-                .OTPTextFormat = txtOtpPtExtFormat.Value.Trim()
+                .OTPTextFormat = txtOtpTextFormat.Value.Trim()
                 .DefaultCountryCode = txtDefCountryCode.Value.Trim()
                 .EnableBillsScreen = cmdEnableBillsScreen.SelectedValue.Trim()
                 .EnableDoctorRating = cmdEnableDoctorRating.SelectedValue.Trim()
                 .AppointmentHINT = txtAppointmentHint.Value.Trim()
                 .NewUserRegHINT = txtNewUserRegHint.Value.Trim()
-                .LoginScreenLabel1 = txtLoginSreenEnLabel1.Value.Trim()
-                .LoginScreenLabel2 = txtLoginSreenEnLabel2.Value.Trim()
-                .NewStabTitle = txtNewStabTitle.Value.Trim()
+                .LoginScreenLabel1 = txtLoginScreenEnLabel1.Value.Trim()
+                .LoginScreenLabel2 = txtLoginScreenEnLabel2.Value.Trim()
+                .NewStabTitle = txtNewsTabTitle.Value.Trim()
                 .TeleConsultEnabled = cmdTeleConsultEnabled.SelectedValue.Trim()
                 .AppID = cmdAppId.SelectedValue.Trim()
                 .ConsutHistoryEnabled = cmdConsultHistoryEnabled.SelectedValue.Trim()
@@ -109,7 +109,7 @@ Partial Class PP_MobileSettings
             ' error text, while an exception shows its own message.
             result = _PortalUsrBll.SaveMobileSettings(PortalMobAppSettings)
             If result = True Then
-                SvingMasg.InnerText = ""
+                SavingMsg.InnerText = ""
                 divMessage.Style.Add("color", "black")
                 divMessage.InnerText = "Data Updated Successfully"
                 _genFun.RunScript(Me, " ShowMessage();$('#DivMain').show();", True)
@@ -118,14 +118,14 @@ Partial Class PP_MobileSettings
 
             Else
                 ' No reload on failure, so the form keeps the values the user entered.
-                SvingMasg.InnerText = "Error"
+                SavingMsg.InnerText = "Error"
                 divMessage.InnerText = "Error On Updating Settings"
                 _genFun.RunScript(Me, "$('#divMessage').show();", True)
             End If
 
 
         Catch ex As Exception
-            ' On this path SvingMasg keeps the "Saving..." text set above.
+            ' On this path SavingMsg keeps the "Saving..." text set above.
             _genFun.AddToLogFile("Error ! MobileSettings.aspx>>btnUpdate_ServerClick() :" & ex.Message, "", "", Nothing)
             divMessage.InnerText = ex.Message
             _genFun.RunScript(Me, "$('#divMessage').show();", True)
@@ -146,17 +146,17 @@ Partial Class PP_MobileSettings
                 ' "U" marks that a settings row exists; "S" is set below when none does.
                 hidMode.Value = "U"
                 If IsDBNull(DTMobSettings.Rows(0).Item("MSC_APPLOGINTYPE")) Then
-                    cmbAappLoginType.SelectedIndex = 1
+                    cmbAppLoginType.SelectedIndex = 1
                 Else
                     ' If the stored value is not one of the list's items, setting SelectedValue
                     ' throws ArgumentOutOfRangeException. The Catch then stops the fill there, so
                     ' every field after this one keeps its previous value.
-                    cmbAappLoginType.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_APPLOGINTYPE"))
+                    cmbAppLoginType.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_APPLOGINTYPE"))
                 End If
                 If IsDBNull(DTMobSettings.Rows(0).Item("MSC_APPFORCEUPDATEREQ")) Then
-                    cmbAappForceUpdateReq.SelectedIndex = 1
+                    cmbAppForceUpdateReq.SelectedIndex = 1
                 Else
-                    cmbAappForceUpdateReq.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_APPFORCEUPDATEREQ"))
+                    cmbAppForceUpdateReq.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_APPFORCEUPDATEREQ"))
                 End If
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_HOSTURL")) Then txtHosturl.Value = CStr(DTMobSettings.Rows(0).Item("MSC_HOSTURL"))
                 If IsDBNull(DTMobSettings.Rows(0).Item("MSC_UPDATEAVAILABLE")) Then
@@ -175,18 +175,18 @@ Partial Class PP_MobileSettings
 
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSN_DATELIMIT")) Then txtDateLimit.Value = CStr(DTMobSettings.Rows(0).Item("MSN_DATELIMIT"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_MEMBEROTPREQ")) Then
-                    cmbMemberOtPreq.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_MEMBEROTPREQ"))
+                    cmbMemberOtpReq.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_MEMBEROTPREQ"))
                 Else
-                    cmbMemberOtPreq.SelectedIndex = 1
+                    cmbMemberOtpReq.SelectedIndex = 1
                 End If
 
-                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_PAYMENTGATEWAYURL")) Then txtPayementGateWayUrl.Value = CStr(DTMobSettings.Rows(0).Item("MSC_PAYMENTGATEWAYURL"))
+                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_PAYMENTGATEWAYURL")) Then txtPaymentGateWayUrl.Value = CStr(DTMobSettings.Rows(0).Item("MSC_PAYMENTGATEWAYURL"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_MARKARRIVAL")) Then
                     cmbMarkarrival.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_MARKARRIVAL"))
                 Else
                     cmbMarkarrival.SelectedIndex = 1
                 End If
-                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_HOSTIPADDRESS")) Then txtHostipAddres.Value = CStr(DTMobSettings.Rows(0).Item("MSC_HOSTIPADDRESS"))
+                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_HOSTIPADDRESS")) Then txtHostipAddress.Value = CStr(DTMobSettings.Rows(0).Item("MSC_HOSTIPADDRESS"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_DESCRIPTION")) Then txtDescription.Value = CStr(DTMobSettings.Rows(0).Item("MSC_DESCRIPTION"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_WEBSITE")) Then txtWebsite.Value = CStr(DTMobSettings.Rows(0).Item("MSC_WEBSITE"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_TCLINK")) Then txtTcLink.Value = CStr(DTMobSettings.Rows(0).Item("MSC_TCLINK"))
@@ -216,16 +216,16 @@ Partial Class PP_MobileSettings
                     cmdSignupMrdMandatory.SelectedIndex = 1
                 End If
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_CALLCENTEREMAIL")) Then
-                    cmdCallCentereMall.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_CALLCENTEREMAIL"))
+                    cmdCallCenterEmail.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_CALLCENTEREMAIL"))
                 Else
-                    cmdCallCentereMall.SelectedIndex = 1
+                    cmdCallCenterEmail.SelectedIndex = 1
                 End If
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_ENABLEEMAILAPPOINTMENT")) Then
                     cmdEnableEmailAppointment.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_ENABLEEMAILAPPOINTMENT"))
                 Else
                     cmdEnableEmailAppointment.SelectedIndex = 1
                 End If
-                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_OTPTEXTFORMAT")) Then txtOtpPtExtFormat.Value = CStr(DTMobSettings.Rows(0).Item("MSC_OTPTEXTFORMAT"))
+                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_OTPTEXTFORMAT")) Then txtOtpTextFormat.Value = CStr(DTMobSettings.Rows(0).Item("MSC_OTPTEXTFORMAT"))
 
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_DEFAULTCOUNTRYCODE")) Then txtDefCountryCode.Value = CStr(DTMobSettings.Rows(0).Item("MSC_DEFAULTCOUNTRYCODE"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_ENABLEBILLSSCREEN")) Then
@@ -240,9 +240,9 @@ Partial Class PP_MobileSettings
                 End If
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_APPOINTMENTHINT")) Then txtAppointmentHint.Value = CStr(DTMobSettings.Rows(0).Item("MSC_APPOINTMENTHINT"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_NEWUSERREGHINT")) Then txtNewUserRegHint.Value = CStr(DTMobSettings.Rows(0).Item("MSC_NEWUSERREGHINT"))
-                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL1")) Then txtLoginSreenEnLabel1.Value = CStr(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL1"))
-                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL2")) Then txtLoginSreenEnLabel2.Value = CStr(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL2"))
-                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_NEWSTABTITLE")) Then txtNewStabTitle.Value = CStr(DTMobSettings.Rows(0).Item("MSC_NEWSTABTITLE"))
+                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL1")) Then txtLoginScreenEnLabel1.Value = CStr(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL1"))
+                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL2")) Then txtLoginScreenEnLabel2.Value = CStr(DTMobSettings.Rows(0).Item("MSC_LOGINSCREENLABEL2"))
+                If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_NEWSTABTITLE")) Then txtNewsTabTitle.Value = CStr(DTMobSettings.Rows(0).Item("MSC_NEWSTABTITLE"))
                 If Not IsDBNull(DTMobSettings.Rows(0).Item("MSC_TELECONSULTENABLED")) Then
                     cmdTeleConsultEnabled.SelectedValue = CStr(DTMobSettings.Rows(0).Item("MSC_TELECONSULTENABLED"))
                 Else

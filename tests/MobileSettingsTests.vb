@@ -60,7 +60,7 @@ Public Class MobileSettingsTests
         For Each input As Match In Regex.Matches(page, "<input name=""(txt\w+)""")
             fields(input.Groups(1).Value) = tag & "-" & input.Groups(1).Value
         Next
-        fields("cmbAappLoginType") = listItem
+        fields("cmbAppLoginType") = listItem
         fields("cmdAppId") = appId
         fields("txtDateLimit") = "30"
         fields("txtFBSLNO") = "7"
@@ -86,7 +86,7 @@ Public Class MobileSettingsTests
     Public Sub LoadWithAnEmptyTableKeepsTheMarkupDefaults()
         Dim page As String = Open()
         Assert.Equal("S", Field(page, "hidMode"))
-        Assert.Equal("PASSWORD", Field(page, "cmbAappLoginType"))
+        Assert.Equal("PASSWORD", Field(page, "cmbAppLoginType"))
         Assert.Equal("Y", Field(page, "cmdAppoinmentEnabled"))
         Assert.Equal("", Field(page, "txtHosturl"))
     End Sub
@@ -125,7 +125,7 @@ Public Class MobileSettingsTests
     Public Sub LoadSelectsTheSecondItemForANullListAndReportsAnUnknownValue()
         site.Sql("INSERT INTO MOBILE_SETTINGS (MSC_APPFORCEUPDATEREQ, MSC_HOSTURL, MSC_WEBSITE) VALUES ('Y', 'host', 'site')")
         Dim page As String = Open()
-        Assert.Equal("OTP", Field(page, "cmbAappLoginType"))
+        Assert.Equal("OTP", Field(page, "cmbAppLoginType"))
         Assert.Equal("N", Field(page, "cmdAppoinmentEnabled"))
         Assert.Equal("", Text(page, "DivMainMsg"))
 
@@ -135,7 +135,7 @@ Public Class MobileSettingsTests
         Assert.Equal("Failed To Load Mobile Settings !", Text(page, "DivMainMsg"))
         Assert.Equal(logLines + 1, site.ErrorLogLines)
         Assert.Equal("host", Field(page, "txtHosturl"))
-        Assert.Equal("Y", Field(page, "cmbAappForceUpdateReq"))
+        Assert.Equal("Y", Field(page, "cmbAppForceUpdateReq"))
         Assert.Equal("", Field(page, "txtWebsite"))
     End Sub
 
