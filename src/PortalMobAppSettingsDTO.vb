@@ -12,7 +12,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Property AppToken As String
         Public Property MsgURL As String
         Public Property FbSlno As String
-        Public Property Appcancelavailable As String
+        Public Property ApptCancelAvailable As String
         Public Property DateLimit As Integer
         Public Property MemberOTPReq As String
         Public Property PaymentGateWayURL As String
@@ -39,10 +39,10 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Property NewUserRegHINT As String
         Public Property LoginScreenLabel1 As String
         Public Property LoginScreenLabel2 As String
-        Public Property NewStabTitle As String
+        Public Property NewsTabTitle As String
         Public Property TeleConsultEnabled As String
         Public Property AppID As String
-        Public Property ConsutHistoryEnabled As String
+        Public Property ConsultHistoryEnabled As String
         Public Property ImmunizationEnabled As String
         Public Property PrescriptionEnabled As String
         Public Property InvestigationEnabled As String

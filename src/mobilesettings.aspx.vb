@@ -62,7 +62,7 @@ Partial Class PP_MobileSettings
                 .AppToken = txtApptoken.Value.Trim()
                 .MsgURL = txtMsgUrl.Value.Trim()
                 .FbSlno = txtFBSLNO.Value.Trim()
-                .Appcancelavailable = cmbApptCancelAvailable.SelectedValue.Trim()
+                .ApptCancelAvailable = cmbApptCancelAvailable.SelectedValue.Trim()
                 ' An empty date limit is written back into the control as 0, so CInt gets "0" and
                 ' the field shows 0 afterwards. Text with only spaces passes this check, and then
                 ' CInt gets "" after the Trim. Non-numeric text does the same. In both cases CInt
@@ -94,10 +94,10 @@ Partial Class PP_MobileSettings
                 .NewUserRegHINT = txtNewUserRegHint.Value.Trim()
                 .LoginScreenLabel1 = txtLoginScreenEnLabel1.Value.Trim()
                 .LoginScreenLabel2 = txtLoginScreenEnLabel2.Value.Trim()
-                .NewStabTitle = txtNewsTabTitle.Value.Trim()
+                .NewsTabTitle = txtNewsTabTitle.Value.Trim()
                 .TeleConsultEnabled = cmdTeleConsultEnabled.SelectedValue.Trim()
                 .AppID = cmdAppId.SelectedValue.Trim()
-                .ConsutHistoryEnabled = cmdConsultHistoryEnabled.SelectedValue.Trim()
+                .ConsultHistoryEnabled = cmdConsultHistoryEnabled.SelectedValue.Trim()
                 .ImmunizationEnabled = cmdImmunizationEnabled.SelectedValue.Trim()
                 .PrescriptionEnabled = cmdPrescriptionEnabled.SelectedValue.Trim()
                 .InvestigationEnabled = cmdInvestigationEnabled.SelectedValue.Trim()
