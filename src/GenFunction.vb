@@ -9,7 +9,7 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' Ends the request in a redirect to the portal's sign-in page (appSetting PortalLoginUrl) when
         ''' the session holds no signed-in portal user.
         ''' </summary>
-        Public Sub CheckPotalSession()
+        Public Sub CheckPortalSession()
             Dim context As HttpContext = HttpContext.Current
             If context.Session("PortalUserId") Is Nothing Then
                 context.Response.Redirect(ConfigurationManager.AppSettings("PortalLoginUrl"), True)

@@ -16,7 +16,7 @@ Partial Class PP_MobileSettings
     ''' </summary>
     Protected Sub Page_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        _genFun.CheckPotalSession()
+        _genFun.CheckPortalSession()
         Try
             ' Fill only on the first GET. On a postback the controls must keep the posted values,
             ' because Load runs before btnUpdate_ServerClick reads them; refilling here would

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A stand-in for the portal's sign-in page, which is not part of this code. It signs the visitor in
-''' by setting the session value that GenFunction.CheckPotalSession reads, asks for nothing, and sends
+''' by setting the session value that GenFunction.CheckPortalSession reads, asks for nothing, and sends
 ''' the visitor back to the settings page.
 ''' </summary>
 Public Class Stubs_Login
