@@ -11,7 +11,7 @@
 <body>
     <form id="formMobSettings" runat="server">
         <asp:ScriptManager ID="Scriptmanager1" runat="server" />
-        <asp:UpdatePanel ID="updPatientList" runat="server">
+        <asp:UpdatePanel ID="updMobSettings" runat="server">
             <ContentTemplate>
             <h2>Mobile App Settings</h2>
             <div id="DivMainMsg" runat="server" style="display:none"></div>

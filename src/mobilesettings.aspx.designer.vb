@@ -433,13 +433,13 @@ Partial Public Class PP_MobileSettings
     Protected WithEvents SavingMsg As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
-    '''updPatientList control.
+    '''updMobSettings control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents updPatientList As Global.System.Web.UI.UpdatePanel
+    Protected WithEvents updMobSettings As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''formMobSettings control.
