@@ -140,8 +140,7 @@ Partial Class PP_MobileSettings
     ''' </summary>
     Private Sub FillMobileSettings()
         Try
-            Dim DTMobSettings As New DataTable
-            DTMobSettings = _PortalUsrBll.GetMobAppSettings
+            Dim DTMobSettings As DataTable = _PortalUsrBll.GetMobAppSettings
             If DTMobSettings.Rows.Count > 0 Then
                 ' "U" marks that a settings row exists; "S" is set below when none does.
                 hidMode.Value = "U"
